@@ -231,4 +231,23 @@ Module DTCdecoder
 
 
     End Sub
+    ' Table file lines: Windows-1252 bytes XORed with DTCKey, written as Base64.
+    Private ReadOnly DTCKey As Byte() = ASCII.GetBytes("DEC2001")
+    Public Function EncryptString(ByVal Text As String) As String
+        Return System.Convert.ToBase64String(DTCXor(GetEncoding(1252).GetBytes(Text)))
+    End Function
+    ' The end of the file (Nothing) or a line that is not Base64 gives Nothing.
+    Public Function DecryptString(ByVal Text As String) As String
+        Try
+            Return GetEncoding(1252).GetString(DTCXor(System.Convert.FromBase64String(Text)))
+        Catch
+            Return Nothing
+        End Try
+    End Function
+    Private Function DTCXor(ByVal Data As Byte()) As Byte()
+        For I As Integer = 0 To Data.Length - 1
+            Data(I) = Data(I) Xor DTCKey(I Mod DTCKey.Length)
+        Next
+        Return Data
+    End Function
 End Module
