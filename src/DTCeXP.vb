@@ -20,8 +20,7 @@ Public Class DTCeXP
     End Sub
 
     Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click
-        ' The pointer can reach Count, one past the last row.
-        If DTCPointer < DTCArray.Count Then
+        If DTCPointer < DTCArray.Count - 1 Then
             DTCPointer += 1
         End If
         dbref()
@@ -34,8 +33,7 @@ Public Class DTCeXP
         dbref()
     End Sub
     Sub dbref()
-        ' Any error, such as a pointer past the last row, is swallowed and the fields keep their
-        ' previous text.
+        ' Any error, such as an empty table, is swallowed and the fields keep their previous text.
         Try
             Dim dbRow As Array = CType(DTCArray(DTCPointer), Array)
             dtc.Text = dbRow(0)
@@ -71,9 +69,7 @@ Public Class DTCeXP
             ' One wheel notch gives a Delta of 120, so a Delta of -240 steps back two codes.
             DTCPointer = DTCPointer + e.Delta / 120
             If DTCPointer < 0 Then DTCPointer = 0
-            ' Count is one past the last index, so at that position dbref leaves the display
-            ' unchanged.
-            If DTCPointer > DTCArray.Count Then DTCPointer = DTCArray.Count
+            If DTCPointer > DTCArray.Count - 1 Then DTCPointer = DTCArray.Count - 1
             dbref()
         Catch ex As Exception
 

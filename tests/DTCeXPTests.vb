@@ -14,6 +14,11 @@ Public Class DTCeXPTests
         f.Button1.PerformClick()
     End Sub
 
+    Private Shared Sub Wheel(ByVal f As DTCeXP, ByVal Delta As Integer)
+        GetType(Control).GetMethod("OnMouseWheel", BindingFlags.NonPublic Or BindingFlags.Instance) _
+            .Invoke(f.dtc, New Object() {New MouseEventArgs(MouseButtons.None, 0, 0, 0, Delta)})
+    End Sub
+
     <Fact> Public Sub StartShowsTheTable()
         Using f As DTCeXP = Shown()
             Assert.Equal("Insert DTC here..", f.dtc.Text)
@@ -63,6 +68,30 @@ Public Class DTCeXPTests
             Assert.StartsWith("C0035" & vbCrLf & "Chassis", f.codesynt.Text)
             Assert.Equal("Left Front Wheel Speed Sensor Circuit", f.desc.Text)
             Assert.Equal("DTC(1) C0035", f.dtcsum2.Text)
+        End Using
+    End Sub
+
+    <Fact> Public Sub BrowseStopsAtTheLastRow()
+        Using f As DTCeXP = Shown()
+            Search(f, "U0121")
+            f.Button3.PerformClick()
+            Assert.Equal("DTC(42) U0121", f.dtcsum2.Text)
+            f.Button2.PerformClick()
+            Assert.Equal("DTC(41) U0101", f.dtcsum2.Text)
+            Assert.Equal("Lost Communication With TCM", f.desc.Text)
+        End Using
+    End Sub
+
+    <Fact> Public Sub MouseWheelStepsRowsWithinTheTable()
+        Using f As DTCeXP = Shown()
+            Search(f, "U0121")
+            Wheel(f, -240)
+            Assert.Equal("DTC(40) U0100", f.dtcsum2.Text)
+            Assert.Equal("Lost Communication With ECM/PCM ""A""", f.desc.Text)
+            Wheel(f, 1200)
+            Assert.Equal("DTC(42) U0121", f.dtcsum2.Text)
+            Wheel(f, -12000)
+            Assert.Equal("DTC(0) B0001", f.dtcsum2.Text)
         End Using
     End Sub
 
