@@ -66,7 +66,7 @@ Module DTCdecoder
                 Case "5"c
                     CODESsystem = "Vehicle Speed & Idle Control"
                 Case "6"c
-                    CODESsystem = "Vehicle Speed & Idle Control"
+                    CODESsystem = "Computer and Output Circuits"
                 Case "7"c
                     CODESsystem = "Transmission"
                 Case "8"c

@@ -37,6 +37,8 @@ Public Class DTCeXPTests
             f.Button3.PerformClick()
             Assert.Equal("P0302", f.dtc.Text)
             Assert.Equal("Cylinder 2 Misfire Detected", f.desc.Text)
+            Search(f, "P0606")
+            Assert.EndsWith("'-Computer and Output Circuits", f.codesynt.Text)
         End Using
     End Sub
 
