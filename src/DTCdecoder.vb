@@ -210,8 +210,7 @@ Module DTCdecoder
                 Try
                     DTCRec = DTCfile.ReadLine
                     Try
-                        ' A blank input line equals Nothing, so the copy stops there and any later
-                        ' lines are dropped.
+                        ' A blank input line is skipped: the readers stop at a blank line.
                         If DTCRec <> Nothing Then DTCfileOut.WriteLine(EncryptString(DTCRec))
                     Catch
 
@@ -219,7 +218,7 @@ Module DTCdecoder
                 Catch
 
                 End Try
-            Loop Until DTCRec = Nothing
+            Loop Until DTCRec Is Nothing
 
             DTCfile.Close()
             DTCfile = Nothing

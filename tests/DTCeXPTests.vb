@@ -113,8 +113,8 @@ Public Class DTCeXPTests
 
     <Fact> Public Sub FileEncWritesATableThatDecryptsLineForLine()
         Dim Folder As String = My.Application.Info.DirectoryPath
-        Dim Rows As String() = {"Test table", "P0301#Cylinder 1 # misfire", "B0001#Airbag " & ChrW(&HE8)}
-        File.WriteAllLines(Folder & "/plain.txt", Rows.Concat({"", "P0302#after a blank line"}), System.Text.Encoding.GetEncoding(1252))
+        Dim Rows As String() = {"Test table", "P0301#Cylinder 1 # misfire", "B0001#Airbag " & ChrW(&HE8), "P0302#after a blank line"}
+        File.WriteAllLines(Folder & "/plain.txt", Rows.Take(3).Concat({""}).Concat(Rows.Skip(3)), System.Text.Encoding.GetEncoding(1252))
         FileEnc("plain.txt", "test.dtc")
         Dim Lines As String() = File.ReadAllLines(Folder & "/test.dtc")
         Assert.Equal({"#DEC2001 DTC Module"}.Concat(Rows), Lines.Select(Function(Line) DecryptString(Line)))
