@@ -146,7 +146,6 @@ Module DTCdecoder
     End Function
     Public Function GetDTCList() As ArrayList
         Dim GDesc As New ArrayList
-        Dim GetDesc(2) As Array
         Dim dtctable As String = My.Application.Info.DirectoryPath & "\TroubleCodes.dtc"
 
         'From dtc file search description 
@@ -191,15 +190,11 @@ Module DTCdecoder
         Return GDesc
     End Function
     Public Sub FileEnc(ByVal infile As String, ByVal outfile As String)
-        Dim GDesc As New ArrayList
-        Dim GetDesc(2) As Array
         ' Both file names are taken relative to the program folder.
         Dim dtctable As String = My.Application.Info.DirectoryPath & "\" & infile
         Dim dtctableOut As String = My.Application.Info.DirectoryPath & "\" & outfile
 
-        Dim DTCRec As String, _
-            GetRec As String, _
-            GetVal As String()
+        Dim DTCRec As String
         Try
             Dim DTCfile As New StreamReader(dtctable, System.Text.Encoding.GetEncoding(1252))
             Dim DTCfileOut As New StreamWriter(dtctableOut)

@@ -44,7 +44,6 @@ Public Class DTCeXP
         End Try
     End Sub
     Sub loadcode()
-        Dim I As String = dtc.Text
         If dtc.Text <> "" Then
             codesynt.Text = GetCodeSynt(dtc.Text)
             desc.Text = GetCodeDesc(dtc.Text)
