@@ -11,7 +11,7 @@ Module DTCdecoder
     Public Function GetCodeSynt(ByVal CODE As String) As String
         Dim CODESystem As String, _
             CODESkind As String, _
-            CODESsystem As String
+            CODESubsystem As String
         Dim UnitAndSys As Char,
             SystemType As Char,
             SubSystem As Char,
@@ -31,7 +31,7 @@ Module DTCdecoder
             'Chek Unit e System
             CODESystem = "Unknow"
             CODESkind = "Unknow"
-            CODESsystem = "Unknow"
+            CODESubsystem = "Unknow"
 
             'DTCUNITS
             Select Case UnitAndSys
@@ -56,29 +56,29 @@ Module DTCdecoder
             'SubSystems
             Select Case SubSystem
                 Case "1"c
-                    CODESsystem = "Emission Management (Fuel or Air)"
+                    CODESubsystem = "Emission Management (Fuel or Air)"
                 Case "2"c
-                    CODESsystem = "Injector Circuit (Fuel or Air)"
+                    CODESubsystem = "Injector Circuit (Fuel or Air)"
                 Case "3"c
-                    CODESsystem = "Ignition or Misfire"
+                    CODESubsystem = "Ignition or Misfire"
                 Case "4"c
-                    CODESsystem = "Emission Control "
+                    CODESubsystem = "Emission Control "
                 Case "5"c
-                    CODESsystem = "Vehicle Speed & Idle Control"
+                    CODESubsystem = "Vehicle Speed & Idle Control"
                 Case "6"c
-                    CODESsystem = "Computer and Output Circuits"
+                    CODESubsystem = "Computer and Output Circuits"
                 Case "7"c
-                    CODESsystem = "Transmission"
+                    CODESubsystem = "Transmission"
                 Case "8"c
-                    CODESsystem = "Transmission"
+                    CODESubsystem = "Transmission"
                 Case "9"c
-                    CODESsystem = "SAE Reserved"
+                    CODESubsystem = "SAE Reserved"
                 Case "0"c
-                    CODESsystem = "SAE Reserved"
+                    CODESubsystem = "SAE Reserved"
                 Case Else
-                    CODESsystem = "Unknow subsystem"
+                    CODESubsystem = "Unknow subsystem"
             End Select
-            Return CODE & vbCrLf & CODESystem & vbCrLf & "  '-" & CODESkind & vbCrLf & "     '-" & CODESsystem
+            Return CODE & vbCrLf & CODESystem & vbCrLf & "  '-" & CODESkind & vbCrLf & "     '-" & CODESubsystem
         Else
             Return "DTC syntax error!"
         End If
