@@ -4,7 +4,7 @@ Imports System.ComponentModel
 Public Class DTCeXP
     Private DTCArray As ArrayList
 
-    Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub DTCeXP_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         dtc.Text = "Insert DTC here.."
         desc.Text = "Welcome!"
