@@ -66,7 +66,7 @@ Public Class DTCeXP
     Private Sub dtc_MouseWheel(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles dtc.MouseWheel
         Try
             ' One wheel notch gives a Delta of 120, so a Delta of -240 steps back two codes.
-            DTCPointer = DTCPointer + e.Delta / 120
+            DTCPointer = DTCPointer + e.Delta / System.Windows.Forms.SystemInformation.MouseWheelScrollDelta
             If DTCPointer < 0 Then DTCPointer = 0
             If DTCPointer > DTCArray.Count - 1 Then DTCPointer = DTCArray.Count - 1
             dbref()
