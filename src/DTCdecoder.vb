@@ -90,7 +90,6 @@ Module DTCdecoder
 
         'From dtc file search description 
         Dim DTCRec As String, _
-            GetRec As String, _
             GetVal As String()
 
         dtcounter = 0
@@ -104,7 +103,7 @@ Module DTCdecoder
                 DTCRec = DecryptString(DTCfile.ReadLine) ' Reads line from the file
                 ' The line after the header is read and thrown away, so it is never matched as a
                 ' code.
-                GetRec = DecryptString(DTCfile.ReadLine)
+                DTCfile.ReadLine()
                 If DTCRec = "#DEC2001 DTC Module" Then
 
                     ' Nothing compares equal to an empty string here, so a blank line ends the
@@ -150,12 +149,11 @@ Module DTCdecoder
 
         'From dtc file search description 
         Dim DTCRec As String, _
-            GetRec As String, _
             GetVal As String()
         Try
             Dim DTCfile As New StreamReader(dtctable, System.Text.Encoding.GetEncoding(1252))
             DTCRec = DecryptString(DTCfile.ReadLine) ' Reads line from the file
-            GetRec = DecryptString(DTCfile.ReadLine)
+            DTCfile.ReadLine()
             If DTCRec = "#DEC2001 DTC Module" Then
                 ' The autocomplete list is cleared only once the header checks out, so a bad file
                 ' keeps the previous entries.

@@ -35,7 +35,7 @@ Public Class DTCeXP
     Sub dbref()
         ' Any error, such as an empty table, is swallowed and the fields keep their previous text.
         Try
-            Dim dbRow As Array = CType(DTCArray(DTCPointer), Array)
+            Dim dbRow As Array = DTCArray(DTCPointer)
             dtc.Text = dbRow(0)
             ' loadcode can change DTCPointer, so the index label is written only after it runs.
             loadcode()
